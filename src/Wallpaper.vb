@@ -34,7 +34,7 @@ Public Class Wallpaper
     ''' call does not save the change itself; Butstart_Click writes the registry Wallpaper value
     ''' pointing at the same bmp.
     ''' </summary>
-    Public Declare Function SystemParametersInfo Lib "user32" Alias "SystemParametersInfoA" (ByVal uAction As Long, ByVal uParam As Long, ByVal lpvParam As Object, ByVal fuWinIni As Long) As Long
+    Public Declare Function SystemParametersInfo Lib "user32" Alias "SystemParametersInfoA" (ByVal uAction As Long, ByVal uParam As Long, ByVal lpvParam As String, ByVal fuWinIni As Long) As Long
     <DllImport("kernel32.dll", EntryPoint:="SetProcessWorkingSetSize", CharSet:=CharSet.Auto, SetLastError:=True)> _
     Private Shared Function SetProcessWorkingSetSize(ByVal ByValprocHandle As IntPtr, ByVal min As Integer, ByVal max As Integer) As Boolean
     End Function

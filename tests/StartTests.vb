@@ -1,0 +1,38 @@
+Public Class StartTests
+    Inherits FormHost
+
+    <Fact>
+    Public Sub LoadReadsListAndOptions()
+        Registry.SetValue(RegToy, "wallpaperinterval", 7200)
+        Registry.SetValue(RegToy, "wallpaperorder", 1)
+        Using f = Open("/x/a.png", "/x/b.png")
+            Assert.Equal({"/x/a.png", "/x/b.png"}, f.LV.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            Assert.Equal(2, f.CbBunit.SelectedIndex)
+            Assert.Equal(2D, f.NUDinterval.Value)
+            Assert.Equal(1, f.CbBorder.SelectedIndex)
+            Assert.NotNull(f.Icon)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IntervalShowsInLargestWholeUnit()
+        Registry.SetValue(RegToy, "wallpaperinterval", 90)
+        Using f = Open()
+            Assert.Equal(0, f.CbBunit.SelectedIndex)
+            Assert.Equal(90D, f.NUDinterval.Value)
+        End Using
+        Registry.SetValue(RegToy, "wallpaperinterval", 300)
+        Using f = Open()
+            Assert.Equal(1, f.CbBunit.SelectedIndex)
+            Assert.Equal(5D, f.NUDinterval.Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClosingWritesTheList()
+        Dim f = Open("/x/a.png")
+        f.LV.Items.Add("/x/b.png")
+        f.Close()
+        Assert.Equal({"/x/a.png", "/x/b.png"}, File.ReadAllLines(Path.Combine(Dir, "wallpaper.txt")))
+    End Sub
+End Class
