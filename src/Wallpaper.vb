@@ -261,7 +261,7 @@ Public Class Wallpaper
                 Next
             End If
             'Chọn ngẫu nhiên trong danh sách còn trống
-            index = liststt.Item(rd.Next(liststt.Count - 1))
+            index = liststt.Item(rd.Next(liststt.Count))
         End If
         If curimage IsNot Nothing Then curimage.Dispose() 'Bỏ ảnh đi 1 lần nữa (Giải phóng bộ nhớ)
     End Sub
@@ -295,6 +295,7 @@ Public Class Wallpaper
     End Sub
     Private Sub NghỉToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NghỉToolStripMenuItem.Click
         Wallpaper_FormClosed(Nothing, Nothing)
+        Close()
     End Sub
     Private Sub Pause(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TạmDừngToolStripMenuItem.Click
         If (isstarted) Then

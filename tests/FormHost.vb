@@ -1,3 +1,5 @@
+Imports System.Drawing
+
 ''' <summary>
 ''' Each test starts with no options in the registry (test.runsettings gives the run its own HOME,
 ''' so its own Mono registry) and no wallpaper.txt, then opens the form as the program does:
@@ -20,5 +22,45 @@ Public MustInherit Class FormHost
         f.Show()
         Application.DoEvents()
         Return f
+    End Function
+
+    ''' <summary>Lets the form handle its events until done says so, five seconds at most.</summary>
+    Protected Sub WaitFor(done As Func(Of Boolean))
+        Dim until = Date.Now.AddSeconds(5)
+        While Not done() AndAlso Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>A small picture of one colour, in the temp folder.</summary>
+    Protected Function Picture(name As String, c As Color) As String
+        Dim p = Path.Combine(Path.GetTempPath(), "wallpaper-test-" & name & ".png")
+        Using b As New Bitmap(4, 4)
+            Using g = Graphics.FromImage(b)
+                g.Clear(c)
+            End Using
+            b.Save(p, Imaging.ImageFormat.Png)
+        End Using
+        Return p
+    End Function
+
+    ''' <summary>
+    ''' Runs a click that opens a modal dialog, hands the dialog to answer once it shows (or closes
+    ''' it), and returns whether one showed.
+    ''' </summary>
+    Protected Function ThroughDialog(click As Action, Optional answer As Action(Of Form) = Nothing) As Boolean
+        Dim seen = False
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToArray()
+                                   seen = True
+                                   If answer Is Nothing Then d.Close() Else answer(d)
+                               Next
+                           End Sub
+        t.Start()
+        click()
+        t.Dispose()
+        Return seen
     End Function
 End Class
