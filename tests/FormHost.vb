@@ -24,6 +24,11 @@ Public MustInherit Class FormHost
         Return f
     End Function
 
+    ''' <summary>The paths in the form's list, in its order.</summary>
+    Protected Function Paths(f As Global.Wallpaper.Wallpaper) As String()
+        Return f.LV.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+    End Function
+
     ''' <summary>Lets the form handle its events until done says so, five seconds at most.</summary>
     Protected Sub WaitFor(done As Func(Of Boolean))
         Dim until = Date.Now.AddSeconds(5)

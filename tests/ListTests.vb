@@ -3,10 +3,6 @@ Imports System.Drawing
 Public Class ListTests
     Inherits FormHost
 
-    Private Function Paths(f As Global.Wallpaper.Wallpaper) As String()
-        Return f.LV.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
-    End Function
-
     <Fact>
     Public Sub AddTakesSeveralPathsFromTheDialog()
         Dim a = Picture("add-a", Color.Red), b = Picture("add-b", Color.Blue)

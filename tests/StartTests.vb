@@ -6,7 +6,7 @@ Public Class StartTests
         Registry.SetValue(RegToy, "wallpaperinterval", 7200)
         Registry.SetValue(RegToy, "wallpaperorder", 1)
         Using f = Open("/x/a.png", "/x/b.png")
-            Assert.Equal({"/x/a.png", "/x/b.png"}, f.LV.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            Assert.Equal({"/x/a.png", "/x/b.png"}, Paths(f))
             Assert.Equal(2, f.CbBunit.SelectedIndex)
             Assert.Equal(2D, f.NUDinterval.Value)
             Assert.Equal(1, f.CbBorder.SelectedIndex)
