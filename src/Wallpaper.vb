@@ -34,13 +34,13 @@ Public Class Wallpaper
     ''' call does not save the change itself; Butstart_Click writes the registry Wallpaper value
     ''' pointing at the same bmp.
     ''' </summary>
-    Public Declare Function SystemParametersInfo Lib "user32" Alias "SystemParametersInfoA" (ByVal uAction As Long, ByVal uParam As Long, ByVal lpvParam As String, ByVal fuWinIni As Long) As Long
+    Public Declare Function SystemParametersInfo Lib "user32" Alias "SystemParametersInfoA" (ByVal uAction As Integer, ByVal uParam As Integer, ByVal lpvParam As String, ByVal fuWinIni As Integer) As Integer
     <DllImport("kernel32.dll", EntryPoint:="SetProcessWorkingSetSize", CharSet:=CharSet.Auto, SetLastError:=True)> _
     Private Shared Function SetProcessWorkingSetSize(ByVal ByValprocHandle As IntPtr, ByVal min As Integer, ByVal max As Integer) As Boolean
     End Function
     Private Sub Butadd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butadd.Click
         OFD.Filter = str(0)
-        OFD.ShowDialog()
+        If OFD.ShowDialog() <> DialogResult.OK Then Exit Sub
         For Each fname As String In OFD.FileNames
             item = LV.Items.Add(fname)
         Next
@@ -65,10 +65,14 @@ Public Class Wallpaper
     'Style của Wallpaper: cách hiện ( 0: chính giữa, 1 : lát , 2: kéo giãn )
     Property style() As String
         Get
-            Return getvalue("HKEY_CURRENT_USER\Control Panel\Desktop", "WallpaperStyle", "0")
+            ' Tile is stored as WallpaperStyle 0 with TileWallpaper 1. A style the list lacks, such
+            ' as fit (6) or fill (10), reads as -1, so none is selected.
+            If getvalue("HKEY_CURRENT_USER\Control Panel\Desktop", "TileWallpaper", "0") = "1" Then Return "1"
+            Return Array.IndexOf({"0", "1", "2"}, CStr(getvalue("HKEY_CURRENT_USER\Control Panel\Desktop", "WallpaperStyle", "0")))
         End Get
         Set(ByVal value As String)
-            Registry.SetValue("HKEY_CURRENT_USER\Control Panel\Desktop", "WallpaperStyle", value)
+            Registry.SetValue("HKEY_CURRENT_USER\Control Panel\Desktop", "WallpaperStyle", If(value = "1", "0", value))
+            Registry.SetValue("HKEY_CURRENT_USER\Control Panel\Desktop", "TileWallpaper", If(value = "1", "1", "0"))
         End Set
     End Property
     'Khoảng thời gian giữa các lần thay đổi (second)
@@ -102,7 +106,9 @@ Public Class Wallpaper
                 Registry.SetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run", "RegToy-Wallpaper", My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & ".exe")
             Else
                 ' Passing False means no exception is thrown when the value is absent.
-                Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue("RegToy-Wallpaper", False)
+                Using key As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+                    key.DeleteValue("RegToy-Wallpaper", False)
+                End Using
             End If
         End Set
     End Property
@@ -217,6 +223,7 @@ Public Class Wallpaper
             Registry.SetValue("HKEY_CURRENT_USER\Control Panel\Desktop", "Wallpaper", dir & "\Wallpaper.bmp")
             If Not ttt Then 'Nếu thứ tự là ngẫu nhiên ( theo giá trị false)
                 'Thêm giá trị và danh sách trạng thái (chưa từng dùng) (.Count=LV.Items.Count)
+                liststt.Clear()
                 For i As Integer = 0 To LV.Items.Count - 1
                     liststt.Add(i)
                 Next
@@ -239,6 +246,12 @@ Public Class Wallpaper
     Private Sub Tm_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tm.Tick
         ' Image.FromFile keeps the source file locked until the image is disposed.
         If curimage IsNot Nothing Then curimage.Dispose() 'Bỏ ảnh cũ đi (Giải phóng bộ nhớ)
+        ' Deleting or checking items can leave index, and indexes in liststt, beyond the list.
+        If LV.Items.Count = 0 Then Return
+        If index >= LV.Items.Count Then
+            index = 0
+            liststt.Clear()
+        End If
         ' A missing file is skipped, but the index still advances to the next item.
         If File.Exists(LV.Items(index).Text) Then 'Nếu có tập tin
             curimage = Image.FromFile(LV.Items(index).Text)
@@ -311,7 +324,7 @@ Public Class Wallpaper
     End Sub
     Private Sub Butsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butsave.Click
         'Các tùy chọn sẽ lưu vào Registry
-        style = CbBstyle.SelectedIndex 'Style
+        If CbBstyle.SelectedIndex <> -1 Then style = CbBstyle.SelectedIndex 'Style
         wallpaperorder() = CbBorder.SelectedIndex 'Thứ tự đổi wp
         wallpaperstartup = CBautorun.Checked 'Tự động khởi động cùng máy
         'Tính khoảng thời gian giữa các lần đổi từ thông tin ở NUD và Cb
@@ -391,8 +404,9 @@ Public Class Wallpaper
     End Sub
     Private Sub TạmDừngVàChạyScreenSaverToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TạmDừngVàChạyScreenSaverToolStripMenuItem.Click
         Pause(Nothing, Nothing)
-        ' SCRNSAVE.EXE holds the path of the current screen saver.
-        Process.Start(getvalue("HKEY_CURRENT_USER\Control Panel\Desktop", "SCRNSAVE.EXE", ""))
+        ' SCRNSAVE.EXE holds the path of the current screen saver, which /s runs; with none set, this only pauses.
+        Dim saver As String = getvalue("HKEY_CURRENT_USER\Control Panel\Desktop", "SCRNSAVE.EXE", "")
+        If saver <> "" Then Process.Start(saver, "/s")
     End Sub
     Public Sub SetProcessWorkingSetSize()
         Try

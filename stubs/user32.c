@@ -4,7 +4,7 @@
    src/Wallpaper.vbproj into libuser32.so beside the exe. */
 #include <stdio.h>
 
-long SystemParametersInfoA(long uAction, long uParam, const char *lpvParam, long fuWinIni)
+int SystemParametersInfoA(unsigned int uAction, unsigned int uParam, const char *lpvParam, unsigned int fuWinIni)
 {
     if (uAction != 20)
         return 0;

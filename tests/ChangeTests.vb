@@ -29,19 +29,20 @@ Public Class ChangeTests
     <Fact>
     Public Sub SaveWritesOptionsAndRunValue()
         Using f = Open()
-            f.CbBstyle.SelectedIndex = 2
+            f.CbBstyle.SelectedIndex = 1
             f.CbBorder.SelectedIndex = 1
             f.CbBunit.SelectedIndex = 1
             f.NUDinterval.Value = 3
             f.CBautorun.Checked = True
             f.Butsave.PerformClick()
-            Assert.Equal("2", Registry.GetValue("HKEY_CURRENT_USER\Control Panel\Desktop", "WallpaperStyle", Nothing))
+            Assert.Equal({"0", "1"}, {Registry.GetValue(Desktop, "WallpaperStyle", Nothing), Registry.GetValue(Desktop, "TileWallpaper", Nothing)})
             Assert.Equal(1, Registry.GetValue(RegToy, "wallpaperorder", Nothing))
             Assert.Equal(180, Registry.GetValue(RegToy, "wallpaperinterval", Nothing))
             Assert.Equal(180000, f.Tm.Interval)
         End Using
         Using f = Open()
             Assert.True(f.CBautorun.Checked)
+            Assert.Equal(1, f.CbBstyle.SelectedIndex)
             f.CBautorun.Checked = False
             f.Butsave.PerformClick()
         End Using
@@ -56,7 +57,7 @@ Public Class ChangeTests
             f.LV.Items.Add("/x/a.png")
             f.Butstart.PerformClick()
             Assert.True(f.Tm.Enabled)
-            Assert.Equal(Dir & "\Wallpaper.bmp", Registry.GetValue("HKEY_CURRENT_USER\Control Panel\Desktop", "Wallpaper", Nothing))
+            Assert.Equal(Dir & "\Wallpaper.bmp", Registry.GetValue(Desktop, "Wallpaper", Nothing))
         End Using
     End Sub
 
@@ -69,6 +70,12 @@ Public Class ChangeTests
                 seen.Add(Shown())
             Next
             Assert.Equal(New Integer?() {Color.Red.ToArgb(), Color.Red.ToArgb(), Color.Blue.ToArgb(), Color.Red.ToArgb()}, seen)
+            ' The next index is now beyond the shortened list, which starts over.
+            f.LV.Items(0).Selected = True
+            f.LV.Items(1).Selected = True
+            f.Butdel.PerformClick()
+            f.ĐổiẢnhNềnToolStripMenuItem.PerformClick()
+            Assert.Equal(Color.Blue.ToArgb(), Shown())
         End Using
     End Sub
 
@@ -89,6 +96,18 @@ Public Class ChangeTests
                 lastOfRound.Add(shownThisRound(2))
             Next
             Assert.True(lastOfRound.Count > 1, "the last picture of the list ends every round")
+            ' Deleting while running leaves indexes beyond the list; then an empty list changes nothing.
+            f.LV.Items(1).Selected = True
+            f.LV.Items(2).Selected = True
+            f.Butdel.PerformClick()
+            For i = 1 To 2
+                f.ĐổiẢnhNềnToolStripMenuItem.PerformClick()
+                Assert.Equal(colours(0), Shown())
+            Next
+            f.LV.Items(0).Selected = True
+            f.Butdel.PerformClick()
+            f.ĐổiẢnhNềnToolStripMenuItem.PerformClick()
+            Assert.True(f.Tm.Enabled)
         End Using
     End Sub
 
@@ -131,15 +150,21 @@ Public Class ChangeTests
         Dim marker = Path.Combine(Path.GetTempPath(), "wallpaper-test-screensaver-ran")
         Dim saver = Path.Combine(Path.GetTempPath(), "wallpaper-test-screensaver")
         File.Delete(marker)
-        File.WriteAllText(saver, "#!/bin/sh" & vbLf & "touch '" & marker & "'" & vbLf)
+        File.WriteAllText(saver, "#!/bin/sh" & vbLf & "echo ""$@"" > '" & marker & "'" & vbLf)
         Process.Start("chmod", "+x " & saver).WaitForExit()
-        Registry.SetValue("HKEY_CURRENT_USER\Control Panel\Desktop", "SCRNSAVE.EXE", saver)
+        ' With no screen saver set, it only pauses.
+        Using f = Open("/x/a.png")
+            f.Butstart.PerformClick()
+            f.TạmDừngVàChạyScreenSaverToolStripMenuItem.PerformClick()
+            Assert.False(f.Tm.Enabled)
+        End Using
+        Registry.SetValue(Desktop, "SCRNSAVE.EXE", saver)
         Using f = Open("/x/a.png")
             f.Butstart.PerformClick()
             f.TạmDừngVàChạyScreenSaverToolStripMenuItem.PerformClick()
             Assert.False(f.Tm.Enabled)
             WaitFor(Function() File.Exists(marker))
-            Assert.True(File.Exists(marker))
+            Assert.Equal("/s", File.ReadAllText(marker).Trim())
         End Using
     End Sub
 

@@ -1,7 +1,7 @@
 Imports System.Drawing
 
 ''' <summary>
-''' Each test starts with no options in the registry (test.runsettings gives the run its own HOME,
+''' Each test starts with no options or desktop values in the registry (test.runsettings gives the run its own HOME,
 ''' so its own Mono registry) and no wallpaper.txt, then opens the form as the program does:
 ''' created with its default constructor and shown, which runs Wallpaper_Load.
 ''' </summary>
@@ -9,9 +9,11 @@ Public MustInherit Class FormHost
     ''' <summary>The folder of Wallpaper.exe, where the form keeps wallpaper.txt and Wallpaper.bmp.</summary>
     Protected ReadOnly Dir As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
     Protected Const RegToy = "HKEY_CURRENT_USER\Software\VELDEDEX\RegToy"
+    Protected Const Desktop = "HKEY_CURRENT_USER\Control Panel\Desktop"
 
     Sub New()
         Registry.CurrentUser.DeleteSubKeyTree("Software\VELDEDEX", False)
+        Registry.CurrentUser.DeleteSubKeyTree("Control Panel", False)
         Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run").Close()
         File.Delete(Path.Combine(Dir, "wallpaper.txt"))
     End Sub

@@ -5,12 +5,17 @@ Public Class StartTests
     Public Sub LoadReadsListAndOptions()
         Registry.SetValue(RegToy, "wallpaperinterval", 7200)
         Registry.SetValue(RegToy, "wallpaperorder", 1)
+        Registry.SetValue(Desktop, "WallpaperStyle", "10")
         Using f = Open("/x/a.png", "/x/b.png")
             Assert.Equal({"/x/a.png", "/x/b.png"}, Paths(f))
             Assert.Equal(2, f.CbBunit.SelectedIndex)
             Assert.Equal(2D, f.NUDinterval.Value)
             Assert.Equal(1, f.CbBorder.SelectedIndex)
             Assert.NotNull(f.Icon)
+            ' Fill is not among the styles shown, so none is selected and saving keeps it.
+            Assert.Equal(-1, f.CbBstyle.SelectedIndex)
+            f.Butsave.PerformClick()
+            Assert.Equal("10", Registry.GetValue(Desktop, "WallpaperStyle", Nothing))
         End Using
     End Sub
 
