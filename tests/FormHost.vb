@@ -1,9 +1,9 @@
 Imports System.Drawing
 
 ''' <summary>
-''' Each test starts with no options or desktop values in the registry (test.runsettings gives the run its own HOME,
-''' so its own Mono registry) and no wallpaper.txt, then opens the form as the program does:
-''' created with its default constructor and shown, which runs Wallpaper_Load.
+''' Each test starts with no options or desktop values in the registry (test.runsettings gives the
+''' run its own HOME, so its own Mono registry) and no wallpaper.txt, then opens the form as the
+''' program does: created with its default constructor and shown, which runs Wallpaper_Load.
 ''' </summary>
 Public MustInherit Class FormHost
     ''' <summary>The folder of Wallpaper.exe, where the form keeps wallpaper.txt and Wallpaper.bmp.</summary>
