@@ -36,7 +36,7 @@ Public Class Wallpaper
     ''' </summary>
     Public Declare Function SystemParametersInfo Lib "user32" Alias "SystemParametersInfoA" (ByVal uAction As Integer, ByVal uParam As Integer, ByVal lpvParam As String, ByVal fuWinIni As Integer) As Integer
     <DllImport("kernel32.dll", EntryPoint:="SetProcessWorkingSetSize", CharSet:=CharSet.Auto, SetLastError:=True)> _
-    Private Shared Function SetProcessWorkingSetSize(ByVal ByValprocHandle As IntPtr, ByVal min As Integer, ByVal max As Integer) As Boolean
+    Private Shared Function SetProcessWorkingSetSize(ByVal procHandle As IntPtr, ByVal min As Integer, ByVal max As Integer) As Boolean
     End Function
     Private Sub Butadd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butadd.Click
         OFD.Filter = str(0)
