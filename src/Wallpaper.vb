@@ -15,7 +15,7 @@ Public Class Wallpaper
     ''' <summary>
     ''' This mirrors wallpaperorder() = 0.
     ''' </summary>
-    Private ttt As Boolean 'true : theo thứ tự
+    Private inorder As Boolean 'true : theo thứ tự
     Private isstarted As Boolean
     Private rd As New Random
     ''' <summary>
@@ -132,7 +132,7 @@ Public Class Wallpaper
         ' The registry string is converted to an integer index.
         CbBstyle.SelectedIndex = style
         CbBorder.SelectedIndex = wallpaperorder()
-        ttt = (wallpaperorder() = 0)
+        inorder = (wallpaperorder() = 0)
         'Giờ sẽ hiển thị ở dạng giây,phút ,giờ
         If (wallpaperinterval Mod 3600 = 0) Then
             CbBunit.SelectedIndex = 2
@@ -217,11 +217,11 @@ Public Class Wallpaper
         If LV.Items.Count = 0 Then
             MessageBox.Show(str(1))
         Else
-            ' Saving first sets Tm.Interval and ttt before the timer starts.
+            ' Saving first sets Tm.Interval and inorder before the timer starts.
             Butsave_Click(Nothing, Nothing) 'Để lưu lại giá trị ban đầu và khoảng time bắt đầu
             ' The desktop setting always points at the single bmp copy that Tm_Tick overwrites.
             Registry.SetValue("HKEY_CURRENT_USER\Control Panel\Desktop", "Wallpaper", dir & "\Wallpaper.bmp")
-            If Not ttt Then 'Nếu thứ tự là ngẫu nhiên ( theo giá trị false)
+            If Not inorder Then 'Nếu thứ tự là ngẫu nhiên ( theo giá trị false)
                 'Thêm giá trị và danh sách trạng thái (chưa từng dùng) (.Count=LV.Items.Count)
                 liststt.Clear()
                 For i As Integer = 0 To LV.Items.Count - 1
@@ -258,7 +258,7 @@ Public Class Wallpaper
             curimage.Save(dir & "\Wallpaper.bmp", System.Drawing.Imaging.ImageFormat.Bmp) 'Lưu một bản sao của bức hình
             SystemParametersInfo(20, 0, dir & "\Wallpaper.bmp", 0) 'Đổi Wallpaper
         End If
-        If ttt Then 'Nếu là theo thứ tự
+        If inorder Then 'Nếu là theo thứ tự
             index = index + 1
             If index = LV.Items.Count Then 'Nếu đã đến cuối thì bắt đầu lại từ đầu
                 index = 0
@@ -342,7 +342,7 @@ Public Class Wallpaper
         'Đổi interval của Tm sang mili giây
         Tm.Interval = interval * 1000
         'Nếu đang chạy thì for qua chạy phần thứ tự một lát
-        ttt = CbBorder.SelectedIndex = 0
+        inorder = CbBorder.SelectedIndex = 0
     End Sub
 #Region "Khu vực chạy ở System Tray"
     Private Sub NI_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NI.MouseClick
