@@ -193,7 +193,6 @@ Public Class Wallpaper
         S.Close()
     End Sub
     Public Function loadgeneralword() As String()
-        Dim i As Integer
         Dim result As New List(Of String)
         Dim S As StreamReader = File.OpenText(dir & "\language\" & language & ".txt")
         'Đọc tiếp phần language
@@ -207,7 +206,6 @@ Public Class Wallpaper
             ' The first 3 characters of every line are dropped, including the "END" line, which
             ' adds an empty last entry. Every line up to END needs at least 3 characters.
             result.Add(temp.Substring(3))
-            i += 1
         Loop Until temp = "END"
         S.Close()
         Return result.ToArray
