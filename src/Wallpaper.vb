@@ -374,18 +374,18 @@ Public Class Wallpaper
         Next
         'SUB 2. LOẠI BỎ TRÙNG LẶP
         'Bắt đầu loại bỏ phần tử có đường dẫn trùng
-        Dim count = LV.Items.Count - 1
+        Dim lastindex = LV.Items.Count - 1
         ' checked(j) marks later copies of an earlier path. For example, a, b, a, c rebuilds as a,
         ' b, c, keeping the first occurrence and the original order.
-        Dim checked(count) As Boolean, arr(count) As String
-        For i = 0 To count
+        Dim checked(lastindex) As Boolean, arr(lastindex) As String
+        For i = 0 To lastindex
             arr(i) = LV.Items(i).Text
         Next
         Dim run As String
-        For i = 0 To count - 1
+        For i = 0 To lastindex - 1
             If Not checked(i) Then
                 run = arr(i)
-                For j = i + 1 To count
+                For j = i + 1 To lastindex
                     If Not checked(j) Then
                         If arr(j) = run Then
                             checked(j) = True
@@ -396,7 +396,7 @@ Public Class Wallpaper
         Next
         ' The list is rebuilt from arr, so the removed duplicates are dropped.
         LV.Items.Clear()
-        For i = 0 To count
+        For i = 0 To lastindex
             If Not checked(i) Then LV.Items.Add(arr(i))
         Next
     End Sub
